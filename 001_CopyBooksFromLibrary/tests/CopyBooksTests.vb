@@ -16,7 +16,7 @@ Public Class CopyBooksTests
 
     Private Function MakeFile(ByVal sFolder As String, ByVal sName As String) As String
         Directory.CreateDirectory(Path.Combine(m_sRoot, sFolder))
-        Dim sFile As String = Path.Combine(Path.Combine(m_sRoot, sFolder), sName)
+        Dim sFile As String = Path.Combine(m_sRoot, sFolder, sName)
         File.WriteAllText(sFile, sFolder & "/" & sName)
         Return sFile
     End Function
