@@ -127,6 +127,7 @@ Public Class frmMain
             myForm = New frmErrorMessage(m_sLogFileName)
 
             myForm.ShowDialog()
+            myForm.Dispose()
         Catch ex As Exception
             MessageBox.Show("The log file '" & m_sLogFileName & "' fail to open.", "ERROR", MessageBoxButtons.OK)
         End Try

@@ -100,7 +100,7 @@ Public Class frmMain
         CheckEnable()
     End Sub
 
-    Private Sub lstAvaliable_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstAvaliable.SelectedIndexChanged, lstSelected.SelectedIndexChanged
+    Private Sub lstAvaliable_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstAvaliable.SelectedIndexChanged, lstSelected.SelectedIndexChanged, txtPathName.TextChanged
         CheckEnable()
     End Sub
 

@@ -35,15 +35,17 @@ Module modGlobals
 
     Public Function SetFolderPermissions(ByVal strFolder As String) As Boolean
         Dim ds As New System.IO.DirectoryInfo(strFolder)
-        Dim dsSecurity As System.Security.AccessControl.DirectorySecurity = ds.GetAccessControl()
+        Dim dsSecurity As System.Security.AccessControl.DirectorySecurity
         Dim MyIdentity As System.Security.Principal.WindowsIdentity = System.Security.Principal.WindowsIdentity.GetCurrent()
-        Dim MyGroups As System.Security.Principal.IdentityReferenceCollection = MyIdentity.Groups
+        Dim MyGroups As System.Security.Principal.IdentityReferenceCollection
         Dim MyCounter As Integer
         Dim glId As System.Security.Principal.IdentityReference
 
         MyCounter = 1
         SetFolderPermissions = False
         Try
+            dsSecurity = ds.GetAccessControl()
+            MyGroups = MyIdentity.Groups
             For Each glId In MyGroups
                 Try
                     Dim NTAccount As System.Security.Principal.IdentityReference = glId.Translate(GetType(System.Security.Principal.NTAccount))
