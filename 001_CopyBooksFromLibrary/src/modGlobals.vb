@@ -17,7 +17,7 @@ Module modGlobals
     Public m_iReturn As Integer = 1
 
     ''' <summary>
-    ''' The log in the user's temp folder, which always exists, so LogError can't fail.
+    ''' The log in the user's temp folder, which always exists.
     ''' </summary>
     Public m_sLogFileName As String = Path.Combine(Path.GetTempPath(), "CopyBooksFromLibrary.log")
     Private m_swLog As StreamWriter = Nothing
